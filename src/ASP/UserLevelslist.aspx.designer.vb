@@ -1,0 +1,4 @@
+Namespace ASP
+Partial Public Class UserLevelslist
+End Class
+End Namespace
