@@ -137,8 +137,9 @@ Public Class AspNetMaker9_Travel_System_Centralized
             TableCaption = tableVar
             For Each member In Me.GetType().GetFields()
                 If member.FieldType Is GetType(cField) Then
-                    Fields.Add(New cField(member.Name))
-                    member.SetValue(Me, Fields(Fields.Count - 1))
+                    Dim fld As New cField(member.Name)
+                    Fields.Add(fld)
+                    member.SetValue(Me, fld)
                 End If
             Next
         End Sub

@@ -43,12 +43,13 @@ Partial Public Class ApplicationDetailsview
 
         ' Loads the row whose ApplicationID the query string gives and sets the fields' view values
         Public Sub Page_Main()
-            Dim key As String = HttpUtility.UrlEncode(Page.Request.QueryString("ApplicationID"))
+            Dim value As String = Page.Request.QueryString("ApplicationID")
+            Dim key As String = HttpUtility.UrlEncode(value)
             EditUrl = "ApplicationDetailsedit.aspx?ApplicationID=" & key
             DeleteUrl = "ApplicationDetailsdelete.aspx?ApplicationID=" & key
             SetupExportOptions(Table, "ApplicationDetailsview.aspx?ApplicationID=" & key & "&amp;")
             Dim id As Integer
-            If Integer.TryParse(Page.Request.QueryString("ApplicationID"), id) Then
+            If Integer.TryParse(value, id) Then
                 Using rs As DbDataReader = ew_ExecuteReader("SELECT * FROM ApplicationDetails WHERE ApplicationID = @p0", id)
                     If rs.Read() Then
                         For Each fld In Table.Fields
